@@ -8,16 +8,27 @@ Partial Public Class Form1
     Dim splitedData() As String ' store splited data 
     Dim blinking As Boolean ' Scale wait tare or zero
     Dim weighingDatabase As String
-    Dim weighingHeader As String
+    Dim weighingHeader As String = "Mode;Operator;Record No;Mode No;Machine ID;Group;Date;Time;Customer Code;Product Code;Gross;Tare;Net;Low;High;Result;Accumulated Total;Unit"
     Dim pieceCountDatabase As String
-    Dim pieceCountHeader As String
+    Dim pieceCountHeader As String = "Mode;Operator;Record No;Mode No;Machine ID;Group;Date;Time;Customer Code;Product Code;Gross;Tare;Net;Accumulated Total;;Pieces;APW;;;;Result"
     Dim atmDatabase As String
-    Dim atmHeader As String
+    Dim atmHeader As String = "Mode;Operator;Record No;Mode No;Machine ID;Group;Date;Time;Customer Code;Product Code;Gross;Tare;Net;Low;High;Result;Accumulated Total;Unit"
     Dim animalDatabase As String
-    Dim animalHeader As String
+    Dim animalHeader As String = "Mode;Operator;Record No;Mode No;Machine ID;Group;Date;Time;Customer Code;Product Code;Gross;Tare;Net;Accumulated Total"
     Dim readAqData As Boolean
     Dim readAnData As Boolean
     Dim commandCount As Integer
+    Dim count As Integer
+    Dim command As String
+    Dim commandList As New List(Of String)
+    Dim MainDisplayWeighing As Boolean
+    Dim operationMode As Integer
+    Dim unit As String
+    Dim totalPieceCount As String
+    Dim weighingSemicolon As String = ";"
+    Dim pieceCountSemicolon As String = ";"
+    Dim atmSemicolon As String = ";"
+    Dim animalSemicolon As String = ";"
 
     Private Sub btnTare_Click(sender As System.Object, e As System.EventArgs) Handles btnTare.Click
         ' Commands start with CR LF and end with a single space.
@@ -145,8 +156,8 @@ Partial Public Class Form1
         'set product code
         System.Threading.Thread.Sleep(1000)
         ' Discards whatever is already buffered, so the reply check that follows sees only the
-        ' answer to this command.
-        comport.ReadExisting()
+        ' answer to this command. Under Mono, ReadExisting would wait while nothing is buffered.
+        comport.DiscardInBuffer()
         Dim tempString As String
         tempString = productCodeData.Text
         ' Every command here ends with a single space. Replacing spaces in the code with character
@@ -161,7 +172,7 @@ Partial Public Class Form1
 
     Private Sub setCustomerCodeBtn_Click(sender As System.Object, e As System.EventArgs) Handles setCustomerCodeBtn.Click
         System.Threading.Thread.Sleep(1000)
-        comport.ReadExisting()
+        comport.DiscardInBuffer()
         Dim tempString As String
         tempString = customerCodeData.Text
         tempString = tempString.Replace(" ", Convert.ToChar(31))

@@ -29,11 +29,11 @@ Partial Public Class Form1
     ''' <summary>
     ''' End terminates the whole process, including the open port and the timer.
     ''' </summary>
-    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs)
+    Private Sub Form1_FormClosed(sender As Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
         End
     End Sub
 
-    Private Sub Form1_Load(sender As Object, e As EventArgs)
+    Private Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         load_comport()
 
         ' The command buttons stay disabled until a port has been opened.
@@ -214,7 +214,7 @@ Partial Public Class Form1
                 isOnApwMode = True
                 commandList.Add("U")
 
-            Case 3 'atm
+            Case 2 'atm
                 MainDisplayWeighing = False
                 commandList.Remove("R") ' for limit high
                 commandList.Remove("S") ' for limit low
