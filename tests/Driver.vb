@@ -40,6 +40,16 @@ Public Class Driver
         If failure IsNot Nothing Then failure.Throw()
     End Sub
 
+    ' Runs a test's body against Form1 started on the stand-in's port, or on another device's.
+    Public Shared Sub RunOnScale(load As Double, mode As Integer, body As Action(Of ScaleLink, Driver), Optional device As String = Nothing)
+        Run(Sub()
+                Using scale As New ScaleLink(load, mode, device), form As New Driver()
+                    form.Start(ScaleLink.Port)
+                    body(scale, form)
+                End Using
+            End Sub)
+    End Sub
+
     Public Sub New()
         Form.Show()
         Pump(0.2)

@@ -35,16 +35,13 @@ Public Class StartTests
 
     <Fact>
     Public Sub StartPollsTheScaleAndStopEndsIt()
-        Driver.Run(Sub()
-                       Using scale As New ScaleLink(1.5), form As New Driver()
-                           form.Start(ScaleLink.Port)
-                           Assert.Equal("Stop", form.Text("btnStartStop"))
-                           Assert.All(commandButtons, Sub(name) Assert.True(form.Find(Of Button)(name).Enabled, name))
-                           Assert.True(form.WaitFor(Function() form.Text("lblNet") = "1.500kg"))
-                           form.Click("btnStartStop")
-                           Assert.Equal("Start", form.Text("btnStartStop"))
-                           Assert.All(commandButtons, Sub(name) Assert.False(form.Find(Of Button)(name).Enabled, name))
-                       End Using
+        Driver.RunOnScale(1.5, 0, Sub(scale, form)
+                       Assert.Equal("Stop", form.Text("btnStartStop"))
+                       Assert.All(commandButtons, Sub(name) Assert.True(form.Find(Of Button)(name).Enabled, name))
+                       Assert.True(form.WaitFor(Function() form.Text("lblNet") = "1.500kg"))
+                       form.Click("btnStartStop")
+                       Assert.Equal("Start", form.Text("btnStartStop"))
+                       Assert.All(commandButtons, Sub(name) Assert.False(form.Find(Of Button)(name).Enabled, name))
                    End Sub)
     End Sub
 
