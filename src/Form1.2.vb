@@ -81,9 +81,9 @@ Partial Public Class Form1
         Static i As Integer = 0
         Dim FileName As String
         FileName = SaveFile.FileName
-        Dim writer As New StreamWriter(FileName)
-        writer.Write(getDatabaseString())
-        writer.Close()
+        Using writer As New StreamWriter(FileName)
+            writer.Write(getDatabaseString())
+        End Using
     End Sub
 
     Private Sub saveEveryOutpuFile()
@@ -91,9 +91,9 @@ Partial Public Class Form1
         Dim fileName As String
         fileName = "\\Mac\Home\Desktop\test" + i.ToString() + ".csv"
         i = i + 1
-        Dim writer As New StreamWriter(fileName)
-        writer.Write(getDatabaseString())
-        writer.Close()
+        Using writer As New StreamWriter(fileName)
+            writer.Write(getDatabaseString())
+        End Using
     End Sub
 
     Private Sub releaseObject(ByVal obj As Object)

@@ -70,9 +70,8 @@ Partial Public Class Form1
 
         If btnStartStop.Text = "Start" Then
 
-            getInformationOfPort()
-
             Try
+                getInformationOfPort()
                 comport.Open()
 
             Catch ex As Exception
@@ -547,13 +546,13 @@ Partial Public Class Form1
         Else
 
             ' A NT reading is net, so gross is net plus tare. For example, 12.50 + 0.30 = 12.8
-            ' is shown as "12.80" using the two decimals of the net field. Removing "," drops
-            ' the grouping separators that FormatNumber adds.
-            bruttoNetto = Double.Parse(splitedData(1)) + Double.Parse(splitedData(2))
+            ' is shown as "12.80" using the two decimals of the net field. The scale writes a
+            ' decimal point whatever the PC's culture, so parsing and formatting are invariant.
+            bruttoNetto = Double.Parse(splitedData(1), Globalization.CultureInfo.InvariantCulture) + Double.Parse(splitedData(2), Globalization.CultureInfo.InvariantCulture)
 
             decimalCount = CInt(calculateDecimal()) 'user input decimal count only
 
-            lblGross.Text = FormatNumber(bruttoNetto.ToString, decimalCount).Replace(",", "") & unit
+            lblGross.Text = bruttoNetto.ToString("F" & decimalCount, Globalization.CultureInfo.InvariantCulture) & unit
             lblNet.Text = splitedData(1) & unit
             lblTare.Text = splitedData(2) & unit
 

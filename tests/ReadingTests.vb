@@ -11,10 +11,17 @@ Public Class ReadingTests
                        Assert.Equal({"1.500kg", "0.000kg", "1.500kg", "1.500kg"}, {form.Text("lblGross"), form.Text("lblTare"), form.Text("lblNet"), form.Text("lblMain")})
                        Assert.Equal({"20.000", "1.000"}, {form.Text("lblHiLimit"), form.Text("lblLoLimit")})
 
-                       form.Click("btnTare")
-                       scale.SetInputs(2)
-                       Assert.True(form.WaitFor(Function() form.Text("lblNet") = "0.500kg"))
-                       Assert.Equal({"2.000kg", "1.500kg", "0.500kg"}, {form.Text("lblGross"), form.Text("lblTare"), form.Text("lblMain")})
+                       ' Tared, on a machine whose culture writes a decimal comma: gross is still net plus tare.
+                       Dim culture As Globalization.CultureInfo = Threading.Thread.CurrentThread.CurrentCulture
+                       Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
+                       Try
+                           form.Click("btnTare")
+                           scale.SetInputs(2)
+                           Assert.True(form.WaitFor(Function() form.Text("lblNet") = "0.500kg"))
+                           Assert.Equal({"2.000kg", "1.500kg", "0.500kg"}, {form.Text("lblGross"), form.Text("lblTare"), form.Text("lblMain")})
+                       Finally
+                           Threading.Thread.CurrentThread.CurrentCulture = culture
+                       End Try
 
                        scale.SetInputs(31)
                        Assert.True(form.WaitFor(Function() form.Text("lblGross") = "Error"))

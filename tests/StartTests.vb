@@ -49,6 +49,8 @@ Public Class StartTests
     Public Sub APortThatCannotBeOpenedShowsTheErrorAndStartsNothing()
         Driver.Run(Sub()
                        Using form As New Driver()
+                           ' No port chosen yet: the same message, not an unhandled error.
+                           Assert.Equal("Error: Please check com port setting", form.Dialog(Sub() form.Click("btnStartStop"), "OK"))
                            form.Find(Of ComboBox)("cmbcom").Text = "/dev/ttyUSB99"
                            Dim shown As String = form.Dialog(Sub() form.Click("btnStartStop"), "OK")
                            Assert.Equal("Error: Please check com port setting", shown)
