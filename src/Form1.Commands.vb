@@ -2,7 +2,7 @@ Imports System.IO
 Partial Public Class Form1
     Inherits System.Windows.Forms.Form
 
-    Dim recieving As Boolean ' a data reveive flag
+    Dim receiving As Boolean ' a data receive flag
     Dim comport As IO.Ports.SerialPort
     Dim dataString As String ' store weight data from scale
     Dim splitedData() As String ' store splited data 
@@ -35,7 +35,7 @@ Partial Public Class Form1
         comport.Write(vbCrLf & "B" & " ")
         ' Clears the receive flags, counter and buffered text, so data received before the command
         ' is not joined to what follows.
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
         dataString = ""
@@ -44,7 +44,7 @@ Partial Public Class Form1
 
     Private Sub btnZero_Click(sender As System.Object, e As System.EventArgs) Handles btnZero.Click
         comport.Write(vbCrLf & "A" & " ")
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
         dataString = ""
@@ -86,7 +86,7 @@ Partial Public Class Form1
         End Using
     End Sub
 
-    Private Sub saveEveryOutpuFile()
+    Private Sub saveEveryOutputFile()
         Static i As Integer = 0
         Dim fileName As String
         fileName = "\\Mac\Home\Desktop\test" + i.ToString() + ".csv"
@@ -158,28 +158,28 @@ Partial Public Class Form1
         ' Discards whatever is already buffered, so the reply check that follows sees only the
         ' answer to this command. Under Mono, ReadExisting would wait while nothing is buffered.
         comport.DiscardInBuffer()
-        Dim tempString As String
-        tempString = productCodeData.Text
+        Dim commandString As String
+        commandString = productCodeData.Text
         ' Every command here ends with a single space. Replacing spaces in the code with character
         ' code 31 keeps that trailing space the only one in the message.
-        tempString = tempString.Replace(" ", Convert.ToChar(31))
-        tempString = vbCrLf & "SB" + tempString + " "
-        comport.Write(tempString)
+        commandString = commandString.Replace(" ", Convert.ToChar(31))
+        commandString = vbCrLf & "SB" + commandString + " "
+        comport.Write(commandString)
         productCodeData.Text = ""
-        initWithSetCusmerCodeAndProductCode()
+        checkSetCodeReply()
 
     End Sub
 
     Private Sub setCustomerCodeBtn_Click(sender As System.Object, e As System.EventArgs) Handles setCustomerCodeBtn.Click
         System.Threading.Thread.Sleep(1000)
         comport.DiscardInBuffer()
-        Dim tempString As String
-        tempString = customerCodeData.Text
-        tempString = tempString.Replace(" ", Convert.ToChar(31))
-        tempString = vbCrLf & "SA" + tempString + " "
-        comport.Write(tempString)
+        Dim commandString As String
+        commandString = customerCodeData.Text
+        commandString = commandString.Replace(" ", Convert.ToChar(31))
+        commandString = vbCrLf & "SA" + commandString + " "
+        comport.Write(commandString)
         customerCodeData.Text = ""
-        initWithSetCusmerCodeAndProductCode()
+        checkSetCodeReply()
 
     End Sub
 
@@ -187,7 +187,7 @@ Partial Public Class Form1
     ''' Waits one second, then reads everything received. Only a reply of exactly "OK", after CR and
     ''' LF are removed, passes. A slower, partial or extra reply shows the error.
     ''' </summary>
-    Private Sub initWithSetCusmerCodeAndProductCode()
+    Private Sub checkSetCodeReply()
         'check reply 
         System.Threading.Thread.Sleep(1000)
         Dim replyString As String
@@ -200,7 +200,7 @@ Partial Public Class Form1
         End If
 
         ' The receive state is reset whether or not the reply was OK.
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
         dataString = ""

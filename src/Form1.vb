@@ -49,15 +49,15 @@ Partial Public Class Form1
     End Sub
 
     Private Sub load_comport()
-        Dim items As String
+        Dim portName As String
 
 
         cmbcom.Items.Clear()
         ' "refresh" is the first entry, and choosing it rescans the ports. Sorting stays off
         ' so it remains first.
         cmbcom.Items.Add("refresh")
-        For Each items In SerialPort.GetPortNames
-            cmbcom.Items.Add(items)
+        For Each portName In SerialPort.GetPortNames
+            cmbcom.Items.Add(portName)
         Next
         cmbcom.Sorted = False
 
@@ -93,7 +93,7 @@ Partial Public Class Form1
 
             ' Clearing both buffers right after opening keeps stale bytes out of the first
             ' reply.
-            comport.DiscardInBuffer()  ' clear all recieved data
+            comport.DiscardInBuffer()  ' clear all received data
             comport.DiscardOutBuffer()  ' clear all pending data no be send out
 
             enableButton()
@@ -105,7 +105,7 @@ Partial Public Class Form1
             btnStartStop.ForeColor = Color.Green
             btnStartStop.Text = "Start"
 
-            recieving = False
+            receiving = False
             blinking = False
 
             comport.Close()
@@ -137,7 +137,7 @@ Partial Public Class Form1
 
         End If
 
-        If recieving = False Then
+        If receiving = False Then
             getCommandList()
             getNextCommand()
 
@@ -145,14 +145,14 @@ Partial Public Class Form1
             sendCommand()
 
 
-            recieving = True
+            receiving = True
         Else
             dataString += comport.ReadExisting
 
             If dataString.IndexOf(vbLf) <> -1 Then
                 selectProcessingMethod()
 
-                recieving = False
+                receiving = False
                 dataString = ""
 
             End If
@@ -348,7 +348,7 @@ Partial Public Class Form1
 
                     splitData()
 
-                    processSdata() 'loimit low
+                    processSdata() 'limit low
 
                 Case "T"
 
@@ -382,7 +382,7 @@ Partial Public Class Form1
 
                     splitData()
 
-                    processUdata() 'Peice count current main
+                    processUdata() 'piece count current main
 
                 Case "V"
                     deleteUnusedChar()
@@ -410,7 +410,7 @@ Partial Public Class Form1
 
                     splitData()
 
-                    processYdata() 'ATM title count
+                    processYdata() 'animal reading
 
                 Case "Aw"
                     deleteUnusedChar()
@@ -519,14 +519,14 @@ Partial Public Class Form1
         Dim decimalCount As Integer
         unit = splitedData(3)
 
-        Dim hasNegative As Boolean
-        Dim bruttoNetto As Double
+        Dim isGrossReading As Boolean
+        Dim gross As Double
 
         If splitedData(1).IndexOf("GS") = -1 Then
 
-            hasNegative = False
+            isGrossReading = False
         Else
-            hasNegative = True
+            isGrossReading = True
         End If
 
         splitedData(1) = splitedData(1).Replace("GS", "")
@@ -538,7 +538,7 @@ Partial Public Class Form1
         Else
             lblStatus.Text = "Unstable"
         End If
-        If hasNegative = True Then
+        If isGrossReading = True Then
 
             lblGross.Text = splitedData(1) & unit
             lblNet.Text = splitedData(1) & unit
@@ -548,11 +548,11 @@ Partial Public Class Form1
             ' A NT reading is net, so gross is net plus tare. For example, 12.50 + 0.30 = 12.8
             ' is shown as "12.80" using the two decimals of the net field. The scale writes a
             ' decimal point whatever the PC's culture, so parsing and formatting are invariant.
-            bruttoNetto = Double.Parse(splitedData(1), Globalization.CultureInfo.InvariantCulture) + Double.Parse(splitedData(2), Globalization.CultureInfo.InvariantCulture)
+            gross = Double.Parse(splitedData(1), Globalization.CultureInfo.InvariantCulture) + Double.Parse(splitedData(2), Globalization.CultureInfo.InvariantCulture)
 
             decimalCount = CInt(calculateDecimal()) 'user input decimal count only
 
-            lblGross.Text = bruttoNetto.ToString("F" & decimalCount, Globalization.CultureInfo.InvariantCulture) & unit
+            lblGross.Text = gross.ToString("F" & decimalCount, Globalization.CultureInfo.InvariantCulture) & unit
             lblNet.Text = splitedData(1) & unit
             lblTare.Text = splitedData(2) & unit
 
@@ -785,7 +785,7 @@ Partial Public Class Form1
         ' partial reply and restarts the list at its first command on the next tick.
         comport.Write(vbNewLine & "E ")
 
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
 
@@ -800,7 +800,7 @@ Partial Public Class Form1
         ' Same reset as the clear button: the partial reply is dropped and the list restarts.
         comport.Write(vbNewLine & "I ")
 
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
 
@@ -814,7 +814,7 @@ Partial Public Class Form1
         ' Same reset as the clear button: the partial reply is dropped and the list restarts.
         comport.Write(vbNewLine & "F ")
 
-        recieving = False
+        receiving = False
         blinking = False
         commandCount = 0
 
