@@ -78,10 +78,7 @@ Partial Public Class Form1
     End Function
 
     Private Sub SaveFile_FileOk(sender As System.Object, e As System.ComponentModel.CancelEventArgs) Handles SaveFile.FileOk
-        Static i As Integer = 0
-        Dim FileName As String
-        FileName = SaveFile.FileName
-        Using writer As New StreamWriter(FileName)
+        Using writer As New StreamWriter(SaveFile.FileName)
             writer.Write(getDatabaseString())
         End Using
     End Sub

@@ -116,7 +116,7 @@ Partial Public Class Form1
     End Sub
 
     Private Sub getInformationOfPort()
-        comport.PortName = cmbcom.Text.ToString
+        comport.PortName = cmbcom.Text
         comport.BaudRate = Val(cmbbaud.Text)
 
     End Sub
@@ -165,10 +165,7 @@ Partial Public Class Form1
             splitedData = Split(dataString, ";")
         ElseIf command = "AB" Or command = "AA" Then
             ' AA and AB replies become one field, so a comma inside a code does not split it.
-            Dim splitedDataSingleString() As String
-            ReDim splitedDataSingleString(0)
-            splitedDataSingleString(0) = dataString
-            splitedData = splitedDataSingleString
+            splitedData = {dataString}
 
 
         Else
@@ -483,7 +480,7 @@ Partial Public Class Form1
 
     Private Sub processAtData()
         ' Field 1 of the ";" split holds the operation mode as an integer.
-        operationMode = Convert.ToInt32(splitedData(1).ToString)
+        operationMode = Convert.ToInt32(splitedData(1))
 
         Select Case operationMode
             Case 0
@@ -550,7 +547,7 @@ Partial Public Class Form1
             ' decimal point whatever the PC's culture, so parsing and formatting are invariant.
             gross = Double.Parse(splitedData(1), Globalization.CultureInfo.InvariantCulture) + Double.Parse(splitedData(2), Globalization.CultureInfo.InvariantCulture)
 
-            decimalCount = CInt(calculateDecimal()) 'user input decimal count only
+            decimalCount = calculateDecimal() 'user input decimal count only
 
             lblGross.Text = gross.ToString("F" & decimalCount, Globalization.CultureInfo.InvariantCulture) & unit
             lblNet.Text = splitedData(1) & unit
@@ -571,13 +568,13 @@ Partial Public Class Form1
     ''' Counts the digits after the first "." or "," in the weight field. For example, "1.250"
     ''' gives 3, and no separator gives 0.
     ''' </summary>
-    Private Function calculateDecimal()
+    Private Function calculateDecimal() As Integer
         Dim decimalCount As Integer = 0
 
         If splitedData(1).IndexOf(".") <> -1 Then
-            decimalCount = splitedData(1).Split(CChar("."))(1).Length
+            decimalCount = splitedData(1).Split("."c)(1).Length
         ElseIf splitedData(1).IndexOf(",") <> -1 Then
-            decimalCount = splitedData(1).Split(CChar(","))(1).Length
+            decimalCount = splitedData(1).Split(","c)(1).Length
         End If
 
         Return decimalCount
@@ -616,7 +613,7 @@ Partial Public Class Form1
     Private Sub processMdata()
         Static dbNo As String = "0"
 
-        If splitedData(0).ToString <> "" And splitedData(0).ToString <> dbNo Then
+        If splitedData(0) <> "" And splitedData(0) <> dbNo Then
 
         End If
 
